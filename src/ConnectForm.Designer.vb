@@ -76,7 +76,7 @@ Partial Class ConnectForm
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "ConnectForm"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Settings"
         Me.ResumeLayout(False)
         Me.PerformLayout()
