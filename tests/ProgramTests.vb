@@ -78,18 +78,18 @@ Public Class ProgramTests
     Public Sub AnnouncementsSetTheAddressOnlyWhileDiscoveryIsOnAndCloseStopsTheListener()
         Dim form As Form1 = ShowMainWindow() 'its Load starts the UDP listener
         Dim announcer As New UdpClient()
-        For Each datagram As String In {"no colon", "127.0.0.1:80"}
-            announcer.Send(Text.Encoding.ASCII.GetBytes(datagram), datagram.Length, "127.0.0.1", UDP_Port)
-        Next
+        Dim announce = Sub(datagram As String) announcer.Send(Text.Encoding.ASCII.GetBytes(datagram), datagram.Length, "127.0.0.1", UDP_Port)
+        announce("no colon")
+        announce("127.0.0.1:80")
         WaitFor(Function() address = "127.0.0.1")
         Assert.Equal("127.0.0.1", address)
         autoconnect = False
-        announcer.Send(Text.Encoding.ASCII.GetBytes("localhost:80"), 12, "127.0.0.1", UDP_Port)
+        announce("localhost:80")
         Threading.Thread.Sleep(500)
         Assert.Equal("127.0.0.1", address)
         form.Close()
         autoconnect = True
-        announcer.Send(Text.Encoding.ASCII.GetBytes("localhost:80"), 12, "127.0.0.1", UDP_Port)
+        announce("localhost:80")
         Threading.Thread.Sleep(500)
         Assert.Equal("127.0.0.1", address)
     End Sub
