@@ -48,7 +48,10 @@ Public Class Form1
 
                 If autoconnect Then
                     Dim pos As Integer = strData.IndexOf(":")
-                    address = strData.Substring(0, pos)
+                    'take it only when it names a host, so that it can't change the rest of the address
+                    If Uri.CheckHostName(strData.Substring(0, pos)) <> UriHostNameType.Unknown Then
+                        address = strData.Substring(0, pos)
+                    End If
                 End If
 
             Catch ex As Exception
@@ -74,7 +77,8 @@ Public Class Form1
             AddHandler wb2.DocumentCompleted, AddressOf wb2_documentComplete
 
         Catch ex As Exception
-            'Do nothing
+            MessageBox.Show(ex.Message, "Error starting the browser")
+            Me.BeginInvoke(New MethodInvoker(AddressOf Close)) 'closes once the form has started
         End Try
 
     End Sub
