@@ -27,8 +27,7 @@ Public Class Form1
             receivingClient = New UdpClient(UDP_Port)
 
             'Create the thread
-            Dim start As New Threading.ThreadStart(AddressOf Receiver)
-            receivingThread = New Threading.Thread(start)
+            receivingThread = New Threading.Thread(AddressOf Receiver)
             receivingThread.IsBackground = True
             receivingThread.Start()
 
@@ -40,7 +39,7 @@ Public Class Form1
         'wait for a response
         Dim remoteEndpoint As IPEndPoint = New IPEndPoint(IPAddress.Any, UDP_Port)
 
-        Do Until False
+        Do
             'Receiving data from bound socket
             Try
                 Dim data As Byte() = receivingClient.Receive(remoteEndpoint)
@@ -149,9 +148,7 @@ Public Class Form1
 
     Protected Overloads Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, _
          ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        Dim key As String
-        key = keyData.ToString
-        If key = "C, Control, Alt" Then
+        If keyData.ToString = "C, Control, Alt" Then
             OpenConnect()
             Return True
         Else
