@@ -36,12 +36,10 @@ Module Module1
         Try
             Dim fileLines() As String = File.ReadAllLines(configLocation & "/config.txt")
             Dim Parameter() As String
-            Dim cmd As String
             For i = 0 To fileLines.Length - 1
                 Parameter = fileLines(i).Split("=")
                 If Parameter.Length > 1 Then
-                    cmd = Parameter(0).ToLower
-                    Select Case cmd
+                    Select Case Parameter(0).ToLower
                         Case "auto"
                             If Parameter(1) = "1" Then
                                 autoconnect = True
